@@ -97,6 +97,7 @@ Public Class FenPrincipal
         Call InitialisationsLibellesApplication()
 
         '--- Titre des bulles d'aide.
+        ToolTip.Active = BullesAide
         BtnDesinstallation.Text = TxtMsg("Desinst")
         ToolTip.SetToolTip(BtnDesinstallation, TxtMsg("IB_Desinst"))
         BtnSelect.Text = TxtMsg("Tout")
