@@ -44,11 +44,11 @@ Module Initialisations
     ''' Libellé d'une clé dans la langue choisie.
     ''' </summary>
     ''' <param name="Cle">Clé du libellé.</param>
-    ''' <returns>Le texte du libellé, ou la clé si elle n'est pas dans le fichier dpp.</returns>
+    ''' <returns>Le texte du libellé.</returns>
     ''' <remarks></remarks>
     Public Function TxtMsg(ByVal Cle As String) As String
 
-        Return If(Libelles.ContainsKey(Cle), Libelles(Cle), Cle)
+        Return Libelles(Cle)
 
     End Function ' TxtMsg
 
