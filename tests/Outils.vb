@@ -53,7 +53,7 @@ Module Outils
     ''' Exécute Action en répondant, dans l'ordre, aux fenêtres modales qu'elle ouvre, comme un utilisateur.
     ''' </summary>
     ''' <param name="Reponses">Pour un MsgBox, le texte du bouton cliqué ; pour FenVersion, les choix à faire avant OK.</param>
-    ''' <returns>Le texte de chaque MsgBox.</returns>
+    ''' <returns>Le texte de chaque MsgBox, lu dans le champ msgbox_text de la boîte de message de Mono.</returns>
     Function Repondre(ByVal Action As Action, ParamArray Reponses() As Object) As List(Of String)
         Dim Textes As New List(Of String)
         Dim Suivante As Integer = 0
