@@ -45,6 +45,7 @@ Public Class FenPrincipalTests
     Public Sub Load_SansArgument_ProposeLesPaquetsDuDossier()
         AjPaquet("Aaa", "M         Menu\Aaa")
         AjPaquet("Bbb", "M         Menu\Bbb")
+        ' Ligne de commande du test host vidée : démarrage sans argument.
         GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .SetValue(PaqDesinst.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)({}))
         Dim Fen As New FenPrincipal
@@ -52,7 +53,7 @@ Public Class FenPrincipalTests
         Repondre(Sub() Fen.Show(), New Action(Of FenVersion)(Sub(F) Return))
         Assert.True(Fen.LstApplis.Visible)
         Assert.Equal({"Aaa", "Bbb"}, Fen.LstApplis.Items.Cast(Of String).OrderBy(Function(N) N))
-        Assert.Equal(Fen.LstApplis.Text & ".dpq", Fen.LstElements.Items(0).SubItems(2).Text)
+        Assert.Equal(Fen.LstApplis.Items(0) & ".dpq", Fen.LstElements.Items(0).SubItems(2).Text)
 
         Fen.LstApplis.SelectedIndex = 1 - Fen.LstApplis.SelectedIndex
         Assert.Equal(Fen.LstApplis.Text & ".dpq", Fen.LstElements.Items(0).SubItems(2).Text)
