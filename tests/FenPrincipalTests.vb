@@ -24,7 +24,7 @@ Public Class FenPrincipalTests
         File.Delete(FichIni)
     End Sub
 
-    ' Tâche 1 : titre, version et lignes dans l'ordre (dpq, raccourcis R/S, dossiers M, fichiers puis leur dossier), toutes cochées.
+    ' Titre, version et lignes dans l'ordre (dpq, raccourcis R/S, dossiers M, fichiers puis leur dossier), toutes cochées.
     <Fact>
     Public Sub ChgAppli_ListeCeQueLePaquetAInstalle()
         AjPaquet("Toto", "R         Menu\Toto.lnk", "M         Menu\Toto", "X         Autre\x.lnk", "S         Bureau\Toto.lnk")
@@ -40,7 +40,7 @@ Public Class FenPrincipalTests
         Assert.All(Fen.LstElements.Items.Cast(Of ListViewItem), Sub(Ligne) Assert.True(Ligne.Checked))
     End Sub
 
-    ' Tâche 2 : sans argument, le combo liste les dpq du dossier, le premier est chargé, un autre choix le charge.
+    ' Sans argument, le combo liste les dpq du dossier, le premier est chargé, un autre choix le charge.
     <Fact>
     Public Sub Load_SansArgument_ProposeLesPaquetsDuDossier()
         AjPaquet("Aaa", "M         Menu\Aaa")
@@ -61,7 +61,7 @@ Public Class FenPrincipalTests
         Fen.Close()
     End Sub
 
-    ' Tâche 3 : Non ne supprime rien ; Oui supprime les lignes cochées (bleu), un dossier non vide reste (rouge), tout est décoché.
+    ' Non ne supprime rien ; Oui supprime les lignes cochées (bleu), un dossier non vide reste (rouge), tout est décoché.
     <Fact>
     Public Sub BtnDesinstallation_SupprimeLesLignesCochees()
         AjPaquet("Toto", "R         Liens\Toto.lnk", "M         Menu\Toto")
@@ -89,7 +89,7 @@ Public Class FenPrincipalTests
         Assert.False(File.Exists(Path.Combine("Toto", "Garder.txt")))
     End Sub
 
-    ' Tâche 4 : tout cocher, tout décocher ; une ligne bleue ou rouge ne se coche plus.
+    ' Tout cocher, tout décocher ; une ligne bleue ou rouge ne se coche plus.
     <Fact>
     Public Sub BtnSelect_BtnDeselect_LaissentDecocheeUneLigneTraitee()
         AjPaquet("Toto", "M         Menu\Toto")
@@ -103,7 +103,7 @@ Public Class FenPrincipalTests
         Assert.Equal({True, False, False, True}, Fen.LstElements.Items.Cast(Of ListViewItem).Select(Function(L) L.Checked))
     End Sub
 
-    ' Tâches 5 et 8 : FenVersion montre le programme ; la langue et les bulles choisies s'appliquent à la fenêtre principale rechargée.
+    ' FenVersion montre le programme ; la langue et les bulles choisies s'appliquent à la fenêtre principale rechargée.
     <Fact>
     Public Sub BtnVersion_ChangeLaLangueEtLesBulles()
         AjPaquet("Toto")
@@ -123,7 +123,7 @@ Public Class FenPrincipalTests
         Assert.Equal("Deletes the ticked items", Fen.ToolTip.GetToolTip(Fen.BtnDesinstallation))
     End Sub
 
-    ' Tâche 6 : chaque clé que demandent FenPrincipal et FenVersion existe dans chaque langue du fichier dpp.
+    ' Chaque clé que demandent FenPrincipal et FenVersion existe dans chaque langue du fichier dpp.
     <Fact>
     Public Sub FichierDpp_TientToutesLesClesDansChaqueLangue()
         Assert.Equal({"Français", "English"}, Langues)
@@ -137,7 +137,7 @@ Public Class FenPrincipalTests
         Next
     End Sub
 
-    ' Tâche 7 : les paramètres sauvegardés reviennent au démarrage suivant ; sans fichier ini, première langue et pas de bulles.
+    ' Les paramètres sauvegardés reviennent au démarrage suivant ; sans fichier ini, première langue et pas de bulles.
     <Fact>
     Public Sub SauvegardeParametresIni_RevientAuDemarrage()
         Langue = "English"
